@@ -880,6 +880,8 @@ Public Class Main_Frm
         Me.Width = My.Settings.cnf_WithForm
         Me.Height = My.Settings.cnf_HeightForm
         Me.Location = New Point(My.Settings.cnf_XposForm, My.Settings.cnf_YposForm)
+        ' The saved place replaces the designer's CenterScreen, which Mono applies after Load.
+        Me.StartPosition = FormStartPosition.Manual
 
     End Sub
 
