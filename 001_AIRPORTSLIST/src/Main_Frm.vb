@@ -241,8 +241,8 @@ Public Class Main_Frm
 
             '=== thread server -----------------------------------------------
             ThreadCreateList = New System.Threading.Thread(AddressOf CreateMyListView)
-            ' Reads CSV columns 1 to 18.
-            ThreadCreateList.Start(18)
+            ' Reads CSV columns 1 to 17.
+            ThreadCreateList.Start(17)
 
         Catch ex As Exception
             '=== Alert error 
@@ -273,7 +273,7 @@ Public Class Main_Frm
 
             '=== thread server -----------------------------------------------
             ThreadCreateList = New System.Threading.Thread(AddressOf CreateMyListView)
-            ThreadCreateList.Start(6)
+            ThreadCreateList.Start(5)
 
         Catch ex As Exception
             '=== Alert error 
@@ -308,7 +308,7 @@ Public Class Main_Frm
 
             '=== thread server -----------------------------------------------
             ThreadCreateList = New System.Threading.Thread(AddressOf CreateMyListView)
-            ThreadCreateList.Start(20)
+            ThreadCreateList.Start(19)
 
         Catch ex As Exception
             '=== Alert error 
@@ -343,7 +343,7 @@ Public Class Main_Frm
 
             '=== thread server -----------------------------------------------
             ThreadCreateList = New System.Threading.Thread(AddressOf CreateMyListView)
-            ThreadCreateList.Start(8)
+            ThreadCreateList.Start(7)
 
         Catch ex As Exception
             '=== Alert error 
@@ -385,7 +385,7 @@ Public Class Main_Frm
 
             '=== thread server -----------------------------------------------
             ThreadCreateList = New System.Threading.Thread(AddressOf CreateMyListView)
-            ThreadCreateList.Start(20)
+            ThreadCreateList.Start(19)
 
         Catch ex As Exception
             '=== Alert error 
