@@ -46,7 +46,9 @@ Public Class AirportsListJobTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' Dispose as well: under Mono, Close alone can leave the form among the open forms.
         form.Close()
+        form.Dispose()
         boxes.Dispose()
     End Sub
 

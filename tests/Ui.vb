@@ -28,8 +28,8 @@ Public Module Ui
                 Dim poll As New Windows.Forms.Timer With {.Interval = 100}
                 AddHandler poll.Tick,
                     Sub()
-                        Dim main = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                        If main Is Nothing OrElse Not main.Visible Then Return
+                        Dim main = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(form) form.Visible)
+                        If main Is Nothing Then Return
                         poll.Stop()
                         Try
                             onShown(main)
