@@ -22,16 +22,16 @@ Public Class FlightDBTests
                 Dim columns = If(table = 3, "(name TEXT)", "(latitude_value REAL, longitude_value REAL)")
                 Execute(connection, $"CREATE TABLE t{table} {columns}")
                 For Each lng In points(table - 1)
-                    Execute(connection, $"INSERT INTO t{table} VALUES (0, @lng)", lng)
+                    Execute(connection, $"INSERT INTO t{table} VALUES (0, @value)", lng)
                 Next
             Next
-            Execute(connection, "INSERT INTO t3 VALUES (@name)", "no place")
+            Execute(connection, "INSERT INTO t3 VALUES (@value)", "no place")
         End Using
     End Sub
 
     Private Shared Sub Execute(connection As SQLiteConnection, sql As String, Optional value As Object = Nothing)
         Using command As New SQLiteCommand(sql, connection)
-            If value IsNot Nothing Then command.Parameters.AddWithValue(If(TypeOf value Is String, "@name", "@lng"), value)
+            If value IsNot Nothing Then command.Parameters.AddWithValue("@value", value)
             command.ExecuteNonQuery()
         End Using
     End Sub
