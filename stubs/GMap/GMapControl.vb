@@ -24,11 +24,10 @@ Namespace Global.GMap.NET.WindowsForms
     End Class
 
     Public Class GMapOverlay
-        Public ReadOnly Property Id As String
         Public ReadOnly Property Markers As New List(Of GMapMarker)
 
+        ''' <summary>The id names the overlay; nothing here looks it up.</summary>
         Public Sub New(id As String)
-            Me.Id = id
         End Sub
     End Class
 
