@@ -2,7 +2,7 @@ Imports AIRPORTS_LIST
 
 Public Class AirportsListStartTests
 
-    Private Shared Function Tool(form As Main_Frm) As ToolStrip
+    Friend Shared Function Tool(form As Main_Frm) As ToolStrip
         Return CType(form.Controls("Main_Mnu"), ToolStrip)
     End Function
 
@@ -53,7 +53,7 @@ Public Class AirportsListJobTests
     End Sub
 
     Private Function Item(name As String) As ToolStripItem
-        Dim bar = CType(form.Controls("Main_Mnu"), ToolStrip)
+        Dim bar = AirportsListStartTests.Tool(form)
         Return If(bar.Items(name), CType(bar.Items("ListSelect_Mnu"), ToolStripDropDownButton).DropDownItems(name))
     End Function
 

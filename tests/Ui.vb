@@ -5,6 +5,7 @@
 Public Module Ui
 
     Public ReadOnly StartPath As String = Application.StartupPath
+    Private ReadOnly LogFile As String = Path.Combine(StartPath, "errorFile.log")
 
     ''' <summary>Pumps this thread's messages until done() is true; False after the time-out.</summary>
     Public Function WaitFor(done As Func(Of Boolean), Optional seconds As Integer = 20) As Boolean
@@ -82,14 +83,12 @@ Public Module Ui
 
     ''' <summary>What errorFile.log beside the programs gained since length, the result of LogLength.</summary>
     Public Function LogSince(length As Long) As String
-        Dim log = Path.Combine(StartPath, "errorFile.log")
-        If Not File.Exists(log) Then Return ""
-        Return File.ReadAllText(log).Substring(CInt(length))
+        If Not File.Exists(LogFile) Then Return ""
+        Return File.ReadAllText(LogFile).Substring(CInt(length))
     End Function
 
     Public Function LogLength() As Long
-        Dim log = Path.Combine(StartPath, "errorFile.log")
-        Return If(File.Exists(log), New FileInfo(log).Length, 0)
+        Return If(File.Exists(LogFile), New FileInfo(LogFile).Length, 0)
     End Function
 
 End Module

@@ -122,10 +122,16 @@ Namespace Global.GMap.NET.WindowsForms
             Return New PointLatLng(Math.Atan(Math.Sinh(mercator)) * 180 / Math.PI, worldX / WorldSize * 360 - 180)
         End Function
 
+        Private ReadOnly Property AllMarkers As IEnumerable(Of GMapMarker)
+            Get
+                Return Overlays.SelectMany(Function(overlay) overlay.Markers)
+            End Get
+        End Property
+
         Private Sub Draw(graphics As Graphics)
             graphics.Clear(EmptyTileColor)
             If provider IsNot Nothing Then graphics.DrawString(provider.Name, Font, Brushes.White, 4, 4)
-            For Each marker In Overlays.SelectMany(Function(overlay) overlay.Markers)
+            For Each marker In AllMarkers
                 Dim local = FromLatLngToLocal(marker.Position)
                 Using brush As New SolidBrush(marker.DotColor)
                     graphics.FillEllipse(brush, local.X - DotRadius, local.Y - DotRadius, 2 * DotRadius, 2 * DotRadius)
@@ -141,7 +147,7 @@ Namespace Global.GMap.NET.WindowsForms
         ''' <summary>A click within a dot raises OnMarkerClick for the dot drawn last there.</summary>
         Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
             MyBase.OnMouseClick(e)
-            Dim hit = Overlays.SelectMany(Function(overlay) overlay.Markers).LastOrDefault(
+            Dim hit = AllMarkers.LastOrDefault(
                 Function(marker)
                     Dim local = FromLatLngToLocal(marker.Position)
                     Return Math.Abs(local.X - e.X) <= DotRadius AndAlso Math.Abs(local.Y - e.Y) <= DotRadius
