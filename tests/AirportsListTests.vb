@@ -14,6 +14,7 @@ Public Class AirportsListStartTests
                 Assert.Equal(Color.FromArgb(33, 34, 33), bar.BackColor)
                 Assert.Equal("Select List", bar.Items("ListSelect_Mnu").Text)
                 Assert.IsType(Of ToolStripTextBox)(bar.Items("AirportSearch_Txt"))
+                Assert.Equal(100, bar.Items("AirportSearch_Txt").Bounds.Width)
                 Assert.Equal("Open Bing Maps", bar.Items("OpnBingMaps_Mnu").Text)
                 Assert.False(bar.Items("OpnBingMaps_Mnu").Enabled)
                 Assert.False(bar.Items("OpnWikipedia_Btn").Enabled)

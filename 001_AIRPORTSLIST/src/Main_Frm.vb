@@ -882,6 +882,8 @@ Public Class Main_Frm
         Me.Location = New Point(My.Settings.cnf_XposForm, My.Settings.cnf_YposForm)
         ' The saved place replaces the designer's CenterScreen, which Mono applies after Load.
         Me.StartPosition = FormStartPosition.Manual
+        ' Mono lays the search box out at its TextBox's preferred width, 0, not the designer's Size.
+        AirportSearch_Txt.TextBox.MinimumSize = AirportSearch_Txt.Size
 
     End Sub
 
