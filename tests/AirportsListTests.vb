@@ -151,7 +151,7 @@ Public Class AirportsListJobTests
             File.Move(navaids & ".away", navaids)
         End Try
         Assert.All(boxes.Texts, Sub(text) Assert.Contains("Open, error log file?", text))
-        Assert.False(form.Enabled)
+        Assert.True(WaitFor(Function() form.Enabled), "a failed load left the form disabled")
     End Sub
 
     <Fact>

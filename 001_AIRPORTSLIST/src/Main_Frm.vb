@@ -160,7 +160,7 @@ Public Class Main_Frm
     Private Sub OpenFlightDATA_Mnu_Click(sender As Object, e As EventArgs) Handles OpenFlightDATA_Mnu.Click
 
         Try
-            ' Keeps the form disabled until AddControl finishes, which blocks a second load while
+            ' Keeps the form disabled until the load ends, which blocks a second load while
             ' the worker thread runs.
             Me.Enabled = False
             LowCasereload()
@@ -503,14 +503,15 @@ Public Class Main_Frm
     ''' <summary>
     ''' Runs on the worker thread started by the menu handlers, with numberEntry as the last CSV
     ''' column read, inclusive. Any exception, such as a missing file or a row with fewer than
-    ''' numberEntry + 1 fields, is logged and ends the load before AddControl runs, so the form
-    ''' stays disabled.
+    ''' numberEntry + 1 fields, is logged and ends the load before AddControl runs; the form is
+    ''' then enabled again without a new list. The file is closed either way.
     ''' </summary>
     Private Sub CreateMyListView(ByVal numberEntry As Integer)
 
+        Dim listFileInMemory As TextFieldParser = Nothing
+
         Try
 
-            Dim listFileInMemory As TextFieldParser
             listFileInMemory = New TextFieldParser(AppDir & listFile)
 
             With listFileInMemory
@@ -740,6 +741,9 @@ Public Class Main_Frm
         Catch ex As Exception
             '=== Alert error 
             AlertERROR("CreateMyListView", ex.Message)
+            Invoke(New MethodInvoker(Sub() Me.Enabled = True))
+        Finally
+            If listFileInMemory IsNot Nothing Then listFileInMemory.Close()
         End Try
 
     End Sub
@@ -861,7 +865,7 @@ Public Class Main_Frm
 
             ' Only after this does Resize touch the list and the next load dispose it.
             handleCreateList = 1
-            ' This is the only place the form is re-enabled after a menu handler disables it.
+            ' A failed load re-enables the form in CreateMyListView instead.
             Me.Enabled = True
 
         Catch ex As Exception
