@@ -50,15 +50,15 @@ Public Class Main_Frm
         End Try
     End Sub
     Private Sub ChargeTB(ByVal TableSelect As String)
+        Dim SQLconnect As New SQLiteConnection("Data Source=" & Dir_DB & ";Version=3;")
+        Dim command As SQLiteCommand = Nothing
+        Dim reader As SQLiteDataReader = Nothing
         Try
-            Dim SQLconnect As New SQLiteConnection("Data Source=" & Dir_DB & ";Version=3;")
             SQLconnect.Open()
 
             ' Table names come from sqlite_master and are quoted as identifiers, with embedded
             ' double quotes doubled, so names with spaces or quotes still parse.
             Dim query As String = "select * from """ & Replace(TableSelect, """", """""") & """"
-            Dim command As SQLiteCommand
-            Dim reader As SQLiteDataReader
             command = New SQLiteCommand(query, SQLconnect)
             reader = command.ExecuteReader()
 
@@ -94,10 +94,14 @@ Public Class Main_Frm
             ' Skipped when the table throws, so the next table reuses this colour; an empty table
             ' still uses up a colour.
             MarkerType += 1
-
-            SQLconnect.Close()
         Catch ex As Exception
             AlertERROR("ChargeTB()", ex.Message + "--" + ex.GetType().ToString())
+        Finally
+            ' Runs also when a table throws. The database file is released only once the reader
+            ' and the command are closed before the connection.
+            If reader IsNot Nothing Then reader.Close()
+            If command IsNot Nothing Then command.Dispose()
+            SQLconnect.Close()
         End Try
     End Sub
     Private Sub OpenMaps()
@@ -221,7 +225,8 @@ Public Class Main_Frm
     Private Sub CalcDist_Btn_Click(sender As Object, e As EventArgs) Handles CalcDist_Btn.Click
         Try
             GetDistance(Convert.ToDouble(LatTstart.Text), Convert.ToDouble(LonGtstart.Text), Convert.ToDouble(LatTend.Text), Convert.ToDouble(LonGtend.Text))
-        Catch
+        Catch ex As Exception
+            AlertERROR("CalcDist_Btn_Click()", ex.Message + "--" + ex.GetType().ToString())
         End Try
     End Sub
     Private Sub OpnBingMap_Btn_Click(sender As Object, e As EventArgs) Handles OpnBingMap_Btn.Click
