@@ -913,7 +913,6 @@ Public Class Main_Frm
                                       & "[" & Application.StartupPath + "\errorFile.log" & "]"
 
         Dim titleAlertERROR As String = "FentaNix - Error -"
-        Dim notifReturnERROR As String = numERROR
 
         Dim writeLog As StreamWriter = File.AppendText(System.Windows.Forms.Application.StartupPath & "\errorFile.log")
         writeLog.Write("----------------------------------------------------------------------------------")
@@ -931,11 +930,11 @@ Public Class Main_Frm
         Dim questAlertERROR As DialogResult = MessageBox.Show(msgAlertERROR, titleAlertERROR, MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If questAlertERROR = DialogResult.Yes Then
 
-            Process.Start("" & Application.StartupPath & "\errorFile.log")
+            Process.Start(Application.StartupPath & "\errorFile.log")
 
         End If
 
-        Return notifReturnERROR
+        Return numERROR
 
     End Function
 
