@@ -62,29 +62,28 @@ Public Class Main_Frm
             command = New SQLiteCommand(query, SQLconnect)
             reader = command.ExecuteReader()
 
-            ' Always 0..6 here because ChargeDB wraps MarkerType before each call.
-            Dim ValueMarkerType As String = MarkerType
             While (reader.Read())
-                Select Case ValueMarkerType
-                    Case "0"
+                ' Always 0..6 here because ChargeDB wraps MarkerType before each call.
+                Select Case MarkerType
+                    Case 0
                         'RED MARKER
                         overlayOne.Markers.Add(New GMarkerGoogle(New PointLatLng(reader("latitude_value"), reader("longitude_value")), GMarkerGoogleType.red))
-                    Case "1"
+                    Case 1
                         'MARKER GREEN
                         overlayOne.Markers.Add(New GMarkerGoogle(New PointLatLng(reader("latitude_value"), reader("longitude_value")), GMarkerGoogleType.green))
-                    Case "2"
+                    Case 2
                         'MARKER PURPLE
                         overlayOne.Markers.Add(New GMarkerGoogle(New PointLatLng(reader("latitude_value"), reader("longitude_value")), GMarkerGoogleType.purple))
-                    Case "3"
+                    Case 3
                         'MARKER YELLOW
                         overlayOne.Markers.Add(New GMarkerGoogle(New PointLatLng(reader("latitude_value"), reader("longitude_value")), GMarkerGoogleType.yellow))
-                    Case "4"
+                    Case 4
                         'MARKER BLUE
                         overlayOne.Markers.Add(New GMarkerGoogle(New PointLatLng(reader("latitude_value"), reader("longitude_value")), GMarkerGoogleType.blue))
-                    Case "5"
+                    Case 5
                         'MARKER ORANGE
                         overlayOne.Markers.Add(New GMarkerGoogle(New PointLatLng(reader("latitude_value"), reader("longitude_value")), GMarkerGoogleType.orange))
-                    Case "6"
+                    Case 6
                         'MARKER LIGHTBLUE
                         overlayOne.Markers.Add(New GMarkerGoogle(New PointLatLng(reader("latitude_value"), reader("longitude_value")), GMarkerGoogleType.lightblue))
                 End Select
@@ -235,8 +234,7 @@ Public Class Main_Frm
             ' comma replacement keeps the decimal separator a dot, so commas never appear in cp.
             Dim coord As String = LatT & "~" & LonGt
             coord = Replace(coord, ",", ".")
-            Dim sDirectionsUrl As String = "bingmaps:?cp=" & coord & "&lvl=14&sty=a&pit=77&hdg=0"
-            Process.Start(sDirectionsUrl)
+            Process.Start("bingmaps:?cp=" & coord & "&lvl=14&sty=a&pit=77&hdg=0")
         Catch ex As Exception
             AlertERROR("OpnBingMap_Btn_Click()", ex.Message + "--" + ex.GetType().ToString())
         End Try
@@ -267,8 +265,6 @@ Public Class Main_Frm
     ''' <param name="numERROR">Section where the error occurred</param>
     ''' <param name="NotifERROR">Error notification</param>
     Function AlertERROR(ByVal numERROR As String, ByVal NotifERROR As String)
-        Dim strERROR = "Error! The program will continue. Infos: " & numERROR
-        Dim resulT As Object = numERROR
         Dim srError As StreamWriter
         ' AppendText creates the log file if absent, else adds to its end.
         srError = File.AppendText(System.Windows.Forms.Application.StartupPath & "\errorFile.log")
@@ -283,6 +279,6 @@ Public Class Main_Frm
         srError.Write("----------------------------------------------------------------------------------")
         srError.WriteLine()
         srError.Close()
-        Return resulT
+        Return numERROR
     End Function
 End Class
